@@ -7,7 +7,7 @@ Public Class start
 
     Function GetMD5FromString(ByVal sText As String) As String
         'Sub um ein String als MD5 zu berechnen
-        Dim MD5 As New Security.Cryptography.MD5CryptoServiceProvider
+        Dim MD5 As New System.Security.Cryptography.MD5CryptoServiceProvider
 
         MD5.ComputeHash(System.Text.Encoding.Default.GetBytes(sText))
 
