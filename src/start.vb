@@ -17,11 +17,11 @@ Public Class start
 
     Function Internet()
         Try
-            If My.Computer.Network.Ping("www.google.de") Then
+            If My.Computer.Network.Ping(My.Settings.InternetHost) Then
                 Return True
             End If
 
-            If Not (My.Computer.Network.Ping("www.google.de")) Then
+            If Not (My.Computer.Network.Ping(My.Settings.InternetHost)) Then
                 Return False
             End If
 
@@ -42,28 +42,32 @@ Public Class start
 
     Public changelogend As String
 
+    Private geladen As Boolean 'Load nur einmal ausführen, auch wenn das Fenster neu erzeugt wird
+
     Private Sub start_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If geladen Then Exit Sub
+        geladen = True
         ShowInTaskbar = False 'fenster ausblenden
         Opacity = 0 'Fenster ausblenden
 
 
 
 
-        If IO.Directory.Exists("C:/Server_Manager\Updates/") Then 'Verzeichniss hinzufügen
+        If IO.Directory.Exists("C:/Server_Manager/Updates/") Then 'Verzeichniss hinzufügen
         Else
-            MkDir("C:/Server_Manager\Updates/") 'Erzeugt Ordner, wenn er nicht da ist
+            MkDir("C:/Server_Manager/Updates/") 'Erzeugt Ordner, wenn er nicht da ist
         End If
 
 
-        If IO.Directory.Exists("C:/Server_Manager\Update_Programm/") Then 'Verzeichniss hinzufügen
+        If IO.Directory.Exists("C:/Server_Manager/Update_Programm/") Then 'Verzeichniss hinzufügen
         Else
-            MkDir("C:/Server_Manager\Update_Programm/") 'Erzeugt Ordner, wenn er nicht da ist
+            MkDir("C:/Server_Manager/Update_Programm/") 'Erzeugt Ordner, wenn er nicht da ist
         End If
 
         'Ganze Banner stuf eignen auf tempordner umleiten und von da aus anzeigen!
-        If IO.Directory.Exists("C:/Server_Manager\Update_Programm/Banner") Then
+        If IO.Directory.Exists("C:/Server_Manager/Update_Programm/Banner") Then
         Else
-            MkDir("C:/Server_Manager\Update_Programm/Banner")
+            MkDir("C:/Server_Manager/Update_Programm/Banner")
 
             bannerladen()
 
@@ -79,18 +83,18 @@ Public Class start
 
             Try
                 CheckForIllegalCrossThreadCalls = False
-                If My.Computer.FileSystem.FileExists("C:\Server_Manager\Versionen\AppVersion") = False Then
+                If My.Computer.FileSystem.FileExists("C:/Server_Manager/Versionen/AppVersion") = False Then
                     Application.Exit()
                     Exit Sub
                 End If
 
-                If My.Computer.FileSystem.DirectoryExists("C:\Server_Manager\Updates") = True Then
-                    My.Computer.FileSystem.DeleteDirectory("C:\Server_Manager\Updates", FileIO.DeleteDirectoryOption.DeleteAllContents)
+                If My.Computer.FileSystem.DirectoryExists("C:/Server_Manager/Updates") = True Then
+                    My.Computer.FileSystem.DeleteDirectory("C:/Server_Manager/Updates", FileIO.DeleteDirectoryOption.DeleteAllContents)
                 End If
 
-                MkDir("C:\Server_Manager\Updates")
+                MkDir("C:/Server_Manager/Updates")
                 'Versionen einlesen
-                Dim Versionenlesen() = File.ReadAllLines("C:/Server_Manager\Versionen/AppVersion")
+                Dim Versionenlesen() = File.ReadAllLines("C:/Server_Manager/Versionen/AppVersion")
                 Dim AppVersion As Integer = Versionenlesen(0) 'AppVersion einlesen
                 Dim versionstr As String = CStr(AppVersion)
 
@@ -99,25 +103,25 @@ Public Class start
 
                 Dim lineCount As Integer = 0  'Startzahl Linicount um auf den Punkt mit der Version zu kommen
 
-                Dim versiondateilink As String = "https://updates.example/Server_Manager/Komponenten.txt"
-                Dim Versionsdateiziel As String = "C:/Server_Manager\Versionen/Vs.sm_man"
-                wx.DownloadFileAsync(New Uri(versiondateilink), Versionsdateiziel)
+                Dim versiondateilink As String = My.Settings.UpdateServer & "Server_Manager/Komponenten.txt"
+                Dim Versionsdateiziel As String = "C:/Server_Manager/Versionen/Vs.sm_man"
+                wx.DownloadFile(New Uri(versiondateilink), Versionsdateiziel)
                 While wx.IsBusy = True
                 End While
 
 
                 Dim UpdateVorhanden As Boolean = False 'Boolean um zu sehen ob ein update verfügbar ist
 
-                Using reader As StreamReader = File.OpenText("C:/Server_Manager\Versionen/Vs.sm_man") 'stet du darauf check ob ein update verfügbar ist
+                Using reader As StreamReader = File.OpenText("C:/Server_Manager/Versionen/Vs.sm_man") 'stet du darauf check ob ein update verfügbar ist
                     Do While Not (reader.Peek < 0) 'Start verschleiffe
                         Dim line As String
                         line = reader.ReadLine '(Verschleifen) Datein zeilenweise einlesen und danach die befehle ausführen und erst dann i + 1 führen und diesen vorgang wiederholen
                         Dim sign() As String = line.Split("~")
                         Dim sdverison As Integer = sign(1) '--- ist der Versions Link
 
-                        If File.Exists("C:/Server_Manager\Versionen/" & sign(0) & ".SMKomponentenVersion") Then
+                        If File.Exists("C:/Server_Manager/Versionen/" & sign(0) & ".SMKomponentenVersion") Then
                             'Altverison einlesen
-                            Using reader2 As StreamReader = File.OpenText("C:/Server_Manager\Versionen/" & sign(0) & ".SMKomponentenVersion")
+                            Using reader2 As StreamReader = File.OpenText("C:/Server_Manager/Versionen/" & sign(0) & ".SMKomponentenVersion")
                                 Do While Not (reader2.Peek < 0) 'Start verschleiffe
                                     Dim dversion As Integer = reader2.ReadToEnd
                                     If dversion < sdverison Then
@@ -311,10 +315,10 @@ Public Class start
         Dim komponentenname As String = Splitdata(0)
         Dim infoversion As String = Splitdata(1)
 
-        Dim versionfile As String = "C:\Server_Manager\Versionen\" & komponentenname & ".SMKomponentenVersion"
+        Dim versionfile As String = "C:/Server_Manager/Versionen/" & komponentenname & ".SMKomponentenVersion"
 
-        Dim downloadlink As String = "https://updates.example/Server_Manager/" & komponentenname & ".zip"
-        Dim downloadziel As String = "C:/Server_Manager\Updates/" & komponentenname & ".zip"
+        Dim downloadlink As String = My.Settings.UpdateServer & "Server_Manager/" & komponentenname & ".zip"
+        Dim downloadziel As String = "C:/Server_Manager/Updates/" & komponentenname & ".zip"
         'Logger starten
         My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
@@ -454,7 +458,7 @@ Public Class start
         Dim anzahll As Integer = 0
         Do
             'Ladet alle banner bilder aus dem ordner im Temp ordner
-            Dim aryFi As String() = IO.Directory.GetFiles("C:\Server_Manager\Update_Programm\Banner")
+            Dim aryFi As String() = IO.Directory.GetFiles("C:/Server_Manager/Update_Programm/Banner")
 
 
             For Each dateiname As String In aryFi
@@ -463,11 +467,11 @@ Public Class start
 
                 Try
                     versionsnummer = Now.ToString("yyyy-MM-dd-HH-mm-ss-fff")
-                    If Not System.IO.Directory.Exists("C:\Server_Manager\Update_Programm\Banner\Temp") Then
-                        MkDir("C:\Server_Manager\Update_Programm\Banner\Temp")
+                    If Not System.IO.Directory.Exists("C:/Server_Manager/Update_Programm/Banner/Temp") Then
+                        MkDir("C:/Server_Manager/Update_Programm/Banner/Temp")
                     End If
-                    My.Computer.FileSystem.CopyFile(dateiname, "C:\Server_Manager\Update_Programm\Banner\Temp\" & versionsnummer)
-                    PictureBox2.Image = Image.FromFile("C:\Server_Manager\Update_Programm\Banner\Temp\" & versionsnummer)
+                    My.Computer.FileSystem.CopyFile(dateiname, "C:/Server_Manager/Update_Programm/Banner/Temp/" & versionsnummer)
+                    PictureBox2.Image = Image.FromFile("C:/Server_Manager/Update_Programm/Banner/Temp/" & versionsnummer)
                     PictureBox2.Refresh()
                 Catch ex As Exception
                 End Try
@@ -481,7 +485,7 @@ Public Class start
             Next
 
 
-            Dim aryFi2 As String() = IO.Directory.GetFiles("C:\Server_Manager\Update_Programm\Banner\Temp")
+            Dim aryFi2 As String() = IO.Directory.GetFiles("C:/Server_Manager/Update_Programm/Banner/Temp")
             For Each zudelsch As String In aryFi2
                 Try
                     System.IO.File.Delete(zudelsch)
@@ -498,17 +502,17 @@ Public Class start
     'bilder laden für banner widerholen
     Async Sub bannerladen()
         Try
-            Dim dlada As String = "https://updates.example/Banner.zip"
-            Dim dlzl As String = "C:/Server_Manager\Update_Programm\Banner.zip"
-            Backgroundwc.DownloadFileAsync(New Uri(dlada), dlzl)
+            Dim dlada As String = My.Settings.UpdateServer & "Banner.zip"
+            Dim dlzl As String = "C:/Server_Manager/Update_Programm/Banner.zip"
+            Backgroundwc.DownloadFile(New Uri(dlada), dlzl)
             While Backgroundwc.IsBusy = True
             End While
 
-            Using zip1 As ZipFile = ZipFile.Read("C:/Server_Manager\Update_Programm\Banner.zip")
+            Using zip1 As ZipFile = ZipFile.Read("C:/Server_Manager/Update_Programm/Banner.zip")
                 Dim e As ZipEntry
 
                 For Each e In zip1
-                    e.Extract("C:/Server_Manager\Update_Programm/Banner", ExtractExistingFileAction.OverwriteSilently)
+                    e.Extract("C:/Server_Manager/Update_Programm/Banner", ExtractExistingFileAction.OverwriteSilently)
                 Next
             End Using
             Await Task.Delay(5)

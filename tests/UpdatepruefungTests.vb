@@ -1,0 +1,72 @@
+Imports System.IO
+Imports Server_Manager_Updater
+
+<Collection("Updater")>
+Public Class UpdatepruefungTests
+
+    <Fact>
+    Sub ListetNeuereKomponentenMitAenderungen()
+        Installation.Neu()
+        Using fragen As New Fragen(DialogResult.No), form As New start()
+            form.Show()
+            Assert.Equal({"Webinterface~3", "Datenbank~6", "Sprachpaket~2"}, form.CheckedListBox1.Items.Cast(Of String))
+            Assert.Equal({"Webinterface~3", "Datenbank~6"}, form.CheckedListBox1.CheckedItems.Cast(Of String))
+            Assert.Equal("2 Komponenten Updates", form.version.Text)
+            Assert.StartsWith("- Neue Übersichtsseite der Server", form.changelog.Text)
+            Assert.Empty(fragen.Titel)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("aktuell")>
+    <InlineData("ohne AppVersion")>
+    <InlineData("ohne Internet")>
+    Sub EndetOhneUpdate(fall As String)
+        Dim baum = Installation.Neu()
+        Select Case fall
+            Case "aktuell"
+                File.WriteAllText(baum & "/Versionen/Webinterface.SMKomponentenVersion", "3")
+                File.WriteAllText(baum & "/Versionen/Datenbank.SMKomponentenVersion", "6")
+            Case "ohne AppVersion"
+                File.Delete(baum & "/Versionen/AppVersion")
+            Case "ohne Internet"
+                Server_Manager_Updater.My.MySettings.Default("InternetHost") = "unerreichbar.invalid"
+        End Select
+        Try
+            Using fragen As New Fragen(DialogResult.No), form As New start()
+                form.Show()
+                Fragen.Warten(Function() fragen.Titel.Any())
+                Assert.Equal({"Setup abbrechen"}, fragen.Titel)
+                Assert.Equal(0, form.Opacity)
+            End Using
+        Finally
+            Server_Manager_Updater.My.MySettings.Default("InternetHost") = "127.0.0.1"
+        End Try
+    End Sub
+
+    <Fact>
+    Sub LaedtUndZeigtBanner()
+        Dim baum = Installation.Neu()
+        Using fragen As New Fragen(DialogResult.No), form As New start()
+            form.Show()
+            Assert.True(File.Exists(baum & "/Update_Programm/Banner/Banner1.png"))
+            Assert.True(File.Exists(baum & "/Update_Programm/Banner/Banner2.png"))
+            Assert.Equal(New Size(1051, 412), form.PictureBox2.Image.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub KnopfZeigtUndVerbirgtDieListe()
+        Installation.Neu()
+        Using fragen As New Fragen(DialogResult.No), form As New start()
+            form.Show()
+            Fragen.Klicken(form.FlatButton2)
+            Assert.True(form.CheckedListBox1.Visible)
+            Assert.Equal(">Updates ausblenden<", form.FlatButton2.Text)
+            Fragen.Klicken(form.FlatButton2)
+            Assert.False(form.CheckedListBox1.Visible)
+            Assert.Equal(">Verfügbare Updates anzeigen<", form.FlatButton2.Text)
+        End Using
+    End Sub
+
+End Class
