@@ -42,12 +42,7 @@ Public Class start
 
     Public changelogend As String
 
-    Private geladen As Boolean 'Load nur einmal ausführen, auch wenn das Fenster neu erzeugt wird
-
     Private Sub start_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If geladen Then Exit Sub
-        geladen = True
-        ShowInTaskbar = False 'fenster ausblenden
         Opacity = 0 'Fenster ausblenden
 
 
@@ -75,7 +70,6 @@ Public Class start
 
         bannerakt()
 
-        ShowInTaskbar = False 'fenster ausblenden
         Opacity = 0 'Fenster ausblenden
         If (Internet() = False) Then
             Application.Exit()
@@ -217,7 +211,6 @@ Public Class start
 
 
                 'Fenster anzeigen Ausgabe about fehler setzen Transp. setzen
-                ShowInTaskbar = True
                 Opacity = 1000
                 Focus()
 
