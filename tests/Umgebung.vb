@@ -87,10 +87,10 @@ Public Class Fragen
     End Sub
 
     ''' <summary>
-    ''' Clicks a control the way a mouse click does, through its OnClick.
+    ''' Raises a pointer event on a control the way the mouse does, through its On... method (OnClick, OnMouseDown, ...).
     ''' </summary>
-    Public Shared Sub Klicken(ziel As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ziel, {EventArgs.Empty})
+    Public Shared Sub Ausloesen(ziel As Control, ereignis As String, Optional e As EventArgs = Nothing)
+        GetType(Control).GetMethod(ereignis, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ziel, {If(e, EventArgs.Empty)})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

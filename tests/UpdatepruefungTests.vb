@@ -60,10 +60,10 @@ Public Class UpdatepruefungTests
         Installation.Neu()
         Using fragen As New Fragen(DialogResult.No), form As New start()
             form.Show()
-            Fragen.Klicken(form.FlatButton2)
+            Fragen.Ausloesen(form.FlatButton2, "OnClick")
             Assert.True(form.CheckedListBox1.Visible)
             Assert.Equal(">Updates ausblenden<", form.FlatButton2.Text)
-            Fragen.Klicken(form.FlatButton2)
+            Fragen.Ausloesen(form.FlatButton2, "OnClick")
             Assert.False(form.CheckedListBox1.Visible)
             Assert.Equal(">Verfügbare Updates anzeigen<", form.FlatButton2.Text)
         End Using
