@@ -72,13 +72,13 @@ Public Class start
 
         Opacity = 0 'Fenster ausblenden
         If (Internet() = False) Then
-            Application.Exit()
+            Close()
         Else
 
             Try
                 CheckForIllegalCrossThreadCalls = False
                 If My.Computer.FileSystem.FileExists("C:/Server_Manager/Versionen/AppVersion") = False Then
-                    Application.Exit()
+                    Close()
                     Exit Sub
                 End If
 
@@ -195,7 +195,7 @@ Public Class start
                 End Using
 
                 If UpdateVorhanden = False Then
-                    Application.Exit()
+                    Close()
                     Exit Sub
                 Else
                 End If
@@ -313,6 +313,8 @@ Public Class start
         Dim downloadlink As String = My.Settings.UpdateServer & "Server_Manager/" & komponentenname & ".zip"
         Dim downloadziel As String = "C:/Server_Manager/Updates/" & komponentenname & ".zip"
         'Logger starten
+        My.Application.Log.DefaultFileLogWriter.Location = Logging.LogFileLocation.Custom 'relativer Name unter dem Arbeitsverzeichnis
+        My.Application.Log.DefaultFileLogWriter.CustomLocation = CurDir()
         My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         My.Application.Log.WriteEntry("Komponente zu Installieren: " & komponentenname & "      Version " & infoversion, TraceEventType.Information)
@@ -371,6 +373,7 @@ Public Class start
             My.Application.Log.WriteEntry("Version setzen ^Fehlgeschlagen: " & ex.Message, TraceEventType.Critical)
             Fehler("Fehler beim Versionssetzen", "Versionsetzen " & komponentenname, ex.Message) 'Sub wird aufgerufen und das programm geschlossen
         End Try
+        My.Application.Log.DefaultFileLogWriter.Close() 'Logdatei für den anderen Thread freigeben
 
     End Sub
 
@@ -378,7 +381,7 @@ Public Class start
         If MsgBox("           Fehler beim Installieren eines Updates!               " & vbCrLf & vbCrLf & "    Beim Installieren eines Updates ist ein kritischer Fehler beim " & Sektion & " aufgetreten! " _
                   & vbCrLf & "Durch diesen Fehler kann das Updaten nicht richtig fertigestellt werden! " & vbCrLf & vbCrLf & "Fehler Nachricht: " & MSG & vbCrLf & "Exakter Fehler: " & dateilmsg _
                   & vbCrLf & "Aufgetreten in: " & Sektion & vbCrLf & " Willst du das Update abbrechen?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Fehler beim Updaten") = vbYes Then
-            Application.Exit()
+            Invoke(Sub() Close()) 'Fehler kommt aus dem Installieren-Thread
         Else
         End If
     End Sub
@@ -523,6 +526,8 @@ Public Class start
 
 
         CheckForIllegalCrossThreadCalls = False
+        My.Application.Log.DefaultFileLogWriter.Location = Logging.LogFileLocation.Custom 'relativer Name unter dem Arbeitsverzeichnis
+        My.Application.Log.DefaultFileLogWriter.CustomLocation = CurDir()
         My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         My.Application.Log.WriteEntry("Update Log Server_Manager   Datum:" & Date.Today & "     Genau:  " & My.Settings.Format & "", TraceEventType.Information)
@@ -534,6 +539,7 @@ Public Class start
         'CheckedListBcheckeditems repent den sender ab also welches item gecheckd wurde
         For Each Item In CheckedListBox1.CheckedIndices
             My.Application.Log.WriteEntry("Starte Thread Installieren(" & CheckedListBox1.Items(Item).ToString & ") )", TraceEventType.Information)
+            My.Application.Log.DefaultFileLogWriter.Close() 'Logdatei für den Installieren-Thread freigeben
             Await Task.Run(Sub() Installieren(CheckedListBox1.Items(Item).ToString))
 
             counter = counter + 1
@@ -544,6 +550,6 @@ Public Class start
         fortschritt.Text = "---"
         Status.Text = "Update Beendet"
         MsgBox("Updates wurden Installiert!", MsgBoxStyle.Information, "Installiert")
-        Application.Exit()
+        Close()
     End Sub
 End Class

@@ -61,17 +61,20 @@ Public Class Fragen
 
     Public ReadOnly Titel As New List(Of String)
     Private ReadOnly antwort As DialogResult
+    Private ReadOnly jaBei As String
     Private WithEvents Uhr As New Timer With {.Interval = 50}
 
-    Sub New(antwort As DialogResult)
+    ''' <param name="jaBei">the caption of a question to answer with Yes instead</param>
+    Sub New(antwort As DialogResult, Optional jaBei As String = Nothing)
         Me.antwort = antwort
+        Me.jaBei = jaBei
         Uhr.Start()
     End Sub
 
     Private Sub Uhr_Tick(sender As Object, e As EventArgs) Handles Uhr.Tick
         For Each frage In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
             Titel.Add(frage.Text)
-            frage.DialogResult = antwort
+            frage.DialogResult = If(frage.Text = jaBei, DialogResult.Yes, antwort)
         Next
     End Sub
 
