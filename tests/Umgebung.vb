@@ -15,7 +15,7 @@ Public Class UpdateServer
         server = Process.Start("bash", $"-c ""exec bash '{Projekt}/stubs/server.sh' '{Path.Combine(Path.GetTempPath(), "updateserver-tests")}' {Port} > /dev/null 2>&1""")
         Server_Manager_Updater.My.MySettings.Default("UpdateServer") = $"http://127.0.0.1:{Port}/"
         Server_Manager_Updater.My.MySettings.Default("InternetHost") = "127.0.0.1"
-        Cursor.Position = Point.Empty 'der Zeiger steht neben den Fenstern der Tests
+        Cursor.Position = Point.Empty 'Zeiger neben die Fenster, sonst erreichen Mausereignisse schon entsorgte Fenster
         Dim bereit = Date.Now.AddSeconds(20)
         Do
             Try
