@@ -15,7 +15,7 @@ cp -r "$root/src/bin/Debug/net48/." "$run/app/"
 sed -i "s#https://updates.example/#http://127.0.0.1:$port/#; s#<value>www.google.de</value>#<value>127.0.0.1</value>#" "$run/app/ServerManagerUpdater.exe.config"
 bash "$root/stubs/server.sh" "$run/www" "$port" > "$run/server.log" 2>&1 &
 server=$!
-trap 'kill $server' EXIT
+trap 'kill $server 2>/dev/null' EXIT
 until (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; do sleep 0.2; done
 cd "$run"
 if [ -n "${DISPLAY:-}" ]; then
