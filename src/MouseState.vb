@@ -18,6 +18,19 @@ End Enum
 
 #End Region
 
+#Region "Theme"
+
+Friend Module Theme
+
+    ''' <summary>
+    ''' Styles of the theme's controls: they paint themselves, double-buffered, and may have a Transparent BackColor.
+    ''' </summary>
+    Friend Const PaintedStyles As ControlStyles = ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor
+
+End Module
+
+#End Region
+
 #Region "FormSkin"
 
 ''' <summary>
@@ -38,7 +51,7 @@ Public Class FormSkin
     Public Property HeaderMaximize As Boolean = False
 
     Sub New()
-        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+        SetStyle(PaintedStyles, True)
         Dock = DockStyle.Fill
     End Sub
 
@@ -99,7 +112,7 @@ Public Class FlatButton
     Public Property Rounded As Boolean = False
 
     Sub New()
-        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+        SetStyle(PaintedStyles, True)
         Size = New Size(106, 32)
         Cursor = Cursors.Hand
     End Sub
@@ -178,7 +191,7 @@ Public Class FlatClose
     Public Property TextColor As Color = Color.FromArgb(243, 243, 243)
 
     Sub New()
-        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+        SetStyle(PaintedStyles, True)
         Size = New Size(18, 18)
         Cursor = Cursors.Hand
     End Sub
@@ -214,7 +227,7 @@ Public Class FlatMini
     Public Property TextColor As Color = Color.FromArgb(243, 243, 243)
 
     Sub New()
-        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+        SetStyle(PaintedStyles, True)
         Size = New Size(18, 18)
         Cursor = Cursors.Hand
     End Sub
@@ -260,7 +273,7 @@ Public Class FlatProgressBar
     End Property
 
     Sub New()
-        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+        SetStyle(PaintedStyles, True)
         Size = New Size(75, 42)
     End Sub
 
