@@ -72,13 +72,13 @@ Public Class start
 
         Opacity = 0 'Fenster ausblenden
         If (Internet() = False) Then
-            Close()
+            Application.Exit()
         Else
 
             Try
                 CheckForIllegalCrossThreadCalls = False
                 If My.Computer.FileSystem.FileExists("C:/Server_Manager/Versionen/AppVersion") = False Then
-                    Close()
+                    Application.Exit()
                     Exit Sub
                 End If
 
@@ -131,7 +131,7 @@ Public Class start
 
                                         Dim changelogread() = File.ReadAllLines("C:/Server_Manager/ChangeLog.txt")
 
-                                        Dim versionzaehlung As Integer = 0
+                                        Dim versionzaehlung As Integer = changelogread.Length 'ohne Eintrag zur Version bleibt der Text leer
 
                                         Try
                                             For i As Integer = 0 To 999999
@@ -195,7 +195,7 @@ Public Class start
                 End Using
 
                 If UpdateVorhanden = False Then
-                    Close()
+                    Application.Exit()
                     Exit Sub
                 Else
                 End If
@@ -216,6 +216,7 @@ Public Class start
 
             Catch ex As Exception
                 MsgBox("Fehler beim starten des Updaters! Fehler: " & ex.Message, MsgBoxStyle.Critical, "Fehler beim Starten")
+                Application.Exit() 'das Fenster ist noch unsichtbar
             End Try
         End If
     End Sub
@@ -223,7 +224,7 @@ Public Class start
     'ChangeLog für eine Komponente lesen
     Sub changeloglesen(Updateversion As String, komponente As String)
         Dim changelogread() = File.ReadAllLines("C:/Server_Manager/ChangeLog.txt")
-        Dim versionzaehlung As Integer = 0
+        Dim versionzaehlung As Integer = changelogread.Length 'ohne Eintrag zur Version bleibt der Text leer
 
         Try
             For i As Integer = 0 To 999999
@@ -322,22 +323,25 @@ Public Class start
         My.Application.Log.WriteEntry("Speicherziel: " & downloadziel, TraceEventType.Information)
 
         Try
-            downloadclient.DownloadFileAsync(New Uri(downloadlink), downloadziel) 'Hier downloadclient verwendet im custom Code um danach aud fortschritt zu prüfen mit my.Webclient
-            Status.Text = "Empfange Daten: " & Toinstall
+            Dim download As Task = downloadclient.DownloadFileTaskAsync(New Uri(downloadlink), downloadziel) 'Hier downloadclient verwendet im custom Code um danach aud fortschritt zu prüfen mit my.Webclient
+            Invoke(Sub() Status.Text = "Empfange Daten: " & Toinstall)
             My.Application.Log.WriteEntry("Starte download", TraceEventType.Information)
-            fortschritt.Text = "Lade..."
-            Status.Text = "Update wird heruntergeladen"
+            Invoke(Sub() fortschritt.Text = "Lade...")
+            Invoke(Sub() Status.Text = "Update wird heruntergeladen")
             While downloadclient.IsBusy = True
                 'downlaod
             End While
+            download.GetAwaiter().GetResult() 'wirft den Fehler des Downloads
             My.Application.Log.WriteEntry("Download erffolgreich", TraceEventType.Information)
         Catch wx As Exception
             My.Application.Log.WriteEntry("Download fehlgeschlagen! " & wx.Message, TraceEventType.Critical)
             Fehler("Fehler beim herunterladen", "Herunterladen " & komponentenname, wx.Message) 'Sub wird aufgerufen und das programm geschlossen
+            My.Application.Log.DefaultFileLogWriter.Close()
+            Exit Sub 'ohne Paket keine neue Version eintragen
         End Try
 
         'Download entpacken
-        Status.Text = "Entpacke: " & Toinstall
+        Invoke(Sub() Status.Text = "Entpacke: " & Toinstall)
 
 
         My.Application.Log.WriteEntry("Biginne entpacken: " & downloadziel, TraceEventType.Information)
@@ -355,13 +359,15 @@ Public Class start
         Catch ex As Exception
             My.Application.Log.WriteEntry("entpacken fehlgeschlagen", TraceEventType.Critical)
             Fehler("Fehler beim entpacken", "Entpacken " & komponentenname, ex.Message) 'Sub wird aufgerufen und das programm geschlossen
+            My.Application.Log.DefaultFileLogWriter.Close()
+            Exit Sub 'ohne Entpacken keine neue Version eintragen
         End Try
 
 
         'Version setzen und schreiben
         Try
             My.Application.Log.WriteEntry("Setze Version: " & infoversion & "   In Pfad: " & versionfile, TraceEventType.Information)
-            Status.Text = "Setze neue Version: " & infoversion
+            Invoke(Sub() Status.Text = "Setze neue Version: " & infoversion)
             If Not File.Exists(versionfile) Then
                 File.Delete(versionfile)
             End If
@@ -378,10 +384,10 @@ Public Class start
     End Sub
 
     Sub Fehler(MSG As String, Sektion As String, dateilmsg As String)
-        If MsgBox("           Fehler beim Installieren eines Updates!               " & vbCrLf & vbCrLf & "    Beim Installieren eines Updates ist ein kritischer Fehler beim " & Sektion & " aufgetreten! " _
+        If Invoke(Function() MsgBox("           Fehler beim Installieren eines Updates!               " & vbCrLf & vbCrLf & "    Beim Installieren eines Updates ist ein kritischer Fehler beim " & Sektion & " aufgetreten! " _
                   & vbCrLf & "Durch diesen Fehler kann das Updaten nicht richtig fertigestellt werden! " & vbCrLf & vbCrLf & "Fehler Nachricht: " & MSG & vbCrLf & "Exakter Fehler: " & dateilmsg _
-                  & vbCrLf & "Aufgetreten in: " & Sektion & vbCrLf & " Willst du das Update abbrechen?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Fehler beim Updaten") = vbYes Then
-            Invoke(Sub() Close()) 'Fehler kommt aus dem Installieren-Thread
+                  & vbCrLf & "Aufgetreten in: " & Sektion & vbCrLf & " Willst du das Update abbrechen?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Fehler beim Updaten")) = vbYes Then
+            Invoke(Sub() Application.Exit())
         Else
         End If
     End Sub
@@ -391,10 +397,10 @@ Public Class start
             If e.TotalBytesToTransfer > 0 Then
                 Invoke(Sub()
                            Me.FlatProgressBar1.Value = CInt((e.BytesTransferred * 100) \ e.TotalBytesToTransfer)
+                           fortschritt.Text = CInt((e.BytesTransferred * 100) \ e.TotalBytesToTransfer) & "%"
                        End Sub)
 
 
-                fortschritt.Text = CInt((e.BytesTransferred * 100) \ e.TotalBytesToTransfer) & "%"
             End If
         End If
     End Sub
@@ -430,6 +436,7 @@ Public Class start
     End Sub
 
     Private Sub start_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.ApplicationExitCall Then Exit Sub 'Das Programm beendet sich selbst: nicht nachfragen
         Dim button As DialogResult = MsgBox("Willst du das Setup wirklich abbrechen?", vbYesNo + MsgBoxStyle.Question, "Setup abbrechen")
         If button = DialogResult.Yes Then
             End
@@ -442,9 +449,11 @@ Public Class start
 
         Try 'sender = Webklient name e = Antwort ist ja oder nich im besten Fall steht sie
             'e kann ausverlesen werden dazu wird einfach mit (e.) aufgerufen worden
-            fortschritt.Text = CStr(e.ProgressPercentage) & "%" 'Anzuzeiegen ist oben in progress bar die nummer statt a +b usw.
-            FlatProgressBar1.Value = e.ProgressPercentage
-            FlatProgressBar1.Refresh()
+            Invoke(Sub()
+                       fortschritt.Text = CStr(e.ProgressPercentage) & "%" 'Anzuzeiegen ist oben in progress bar die nummer statt a +b usw.
+                       FlatProgressBar1.Value = e.ProgressPercentage
+                       FlatProgressBar1.Refresh()
+                   End Sub)
         Catch ex As Exception
         End Try
     End Sub
@@ -550,6 +559,6 @@ Public Class start
         fortschritt.Text = "---"
         Status.Text = "Update Beendet"
         MsgBox("Updates wurden Installiert!", MsgBoxStyle.Information, "Installiert")
-        Close()
+        Application.Exit()
     End Sub
 End Class

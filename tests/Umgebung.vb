@@ -48,6 +48,8 @@ Public Class Installation
         Dim ordner = Path.Combine(Path.GetTempPath(), "updater-" & Guid.NewGuid().ToString("N"))
         My.Computer.FileSystem.CopyDirectory(Path.Combine(UpdateServer.Projekt, "stubs/Server_Manager"), Path.Combine(ordner, "C:/Server_Manager"))
         Directory.SetCurrentDirectory(ordner)
+        Server_Manager_Updater.My.Application.Log.DefaultFileLogWriter.Close() 'schreibt sonst noch in die Logdatei des vorigen Tests
+        Application.DoEvents() 'nimmt das Ende aus einem Application.Exit des vorigen Tests ab, sonst endet der nächste Dialog sofort
         Return Path.Combine(ordner, "C:/Server_Manager")
     End Function
 
@@ -60,6 +62,7 @@ Public Class Fragen
     Implements IDisposable
 
     Public ReadOnly Titel As New List(Of String)
+    Public ReadOnly AusFremdemThread As New List(Of String)
     Private ReadOnly antwort As DialogResult
     Private ReadOnly jaBei As String
     Private WithEvents Uhr As New Timer With {.Interval = 50}
@@ -74,6 +77,7 @@ Public Class Fragen
     Private Sub Uhr_Tick(sender As Object, e As EventArgs) Handles Uhr.Tick
         For Each frage In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
             Titel.Add(frage.Text)
+            If frage.InvokeRequired Then AusFremdemThread.Add(frage.Text)
             frage.DialogResult = If(frage.Text = jaBei, DialogResult.Yes, antwort)
         Next
     End Sub

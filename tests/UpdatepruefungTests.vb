@@ -18,11 +18,13 @@ Public Class UpdatepruefungTests
     End Sub
 
     <Theory>
-    <InlineData("aktuell")>
-    <InlineData("ohne AppVersion")>
-    <InlineData("ohne Internet")>
-    Sub EndetOhneUpdate(fall As String)
+    <InlineData("aktuell", "")>
+    <InlineData("ohne AppVersion", "")>
+    <InlineData("ohne Internet", "")>
+    <InlineData("ohne Updateserver", "Fehler beim Starten")>
+    Sub EndetOhneUpdate(fall As String, erwarteteFragen As String)
         Dim baum = Installation.Neu()
+        Dim bisherigerServer = Server_Manager_Updater.My.MySettings.Default("UpdateServer")
         Select Case fall
             Case "aktuell"
                 File.WriteAllText(baum & "/Versionen/Webinterface.SMKomponentenVersion", "3")
@@ -31,15 +33,19 @@ Public Class UpdatepruefungTests
                 File.Delete(baum & "/Versionen/AppVersion")
             Case "ohne Internet"
                 Server_Manager_Updater.My.MySettings.Default("InternetHost") = "unerreichbar.invalid"
+            Case "ohne Updateserver" 'nach einem früheren Start, die Banner sind schon da
+                My.Computer.FileSystem.CopyDirectory(UpdateServer.Projekt & "/stubs/server/Banner", baum & "/Update_Programm/Banner")
+                Server_Manager_Updater.My.MySettings.Default("UpdateServer") = "http://127.0.0.1:1/"
         End Select
         Try
             Using fragen As New Fragen(DialogResult.No), form As New start()
                 form.Show()
-                Fragen.Warten(Function() fragen.Titel.Any())
-                Assert.Equal({"Setup abbrechen"}, fragen.Titel)
-                Assert.Equal(0, form.Opacity)
+                Fragen.Warten(Function() form.IsDisposed)
+                Assert.True(form.IsDisposed)
+                Assert.Equal(erwarteteFragen, String.Join("|", fragen.Titel))
             End Using
         Finally
+            Server_Manager_Updater.My.MySettings.Default("UpdateServer") = bisherigerServer
             Server_Manager_Updater.My.MySettings.Default("InternetHost") = "127.0.0.1"
         End Try
     End Sub
