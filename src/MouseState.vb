@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 
 #End Region
 
-#Region "Slider"
+#Region "MouseState"
 
 ''' <summary>
 ''' Pointer states for custom-drawn controls, stored as single bytes.

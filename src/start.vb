@@ -110,21 +110,21 @@ Public Class start
                     Do While Not (reader.Peek < 0) 'Start verschleiffe
                         Dim line As String
                         line = reader.ReadLine '(Verschleifen) Datein zeilenweise einlesen und danach die befehle ausführen und erst dann i + 1 führen und diesen vorgang wiederholen
-                        Dim sign() As String = line.Split("~")
-                        Dim sdverison As Integer = sign(1) '--- ist der Versions Link
+                        Dim Splitdata() As String = line.Split("~")
+                        Dim serverversion As Integer = Splitdata(1) '--- ist der Versions Link
 
-                        If File.Exists("C:/Server_Manager/Versionen/" & sign(0) & ".SMKomponentenVersion") Then
+                        If File.Exists("C:/Server_Manager/Versionen/" & Splitdata(0) & ".SMKomponentenVersion") Then
                             'Altverison einlesen
-                            Using reader2 As StreamReader = File.OpenText("C:/Server_Manager/Versionen/" & sign(0) & ".SMKomponentenVersion")
+                            Using reader2 As StreamReader = File.OpenText("C:/Server_Manager/Versionen/" & Splitdata(0) & ".SMKomponentenVersion")
                                 Do While Not (reader2.Peek < 0) 'Start verschleiffe
-                                    Dim dversion As Integer = reader2.ReadToEnd
-                                    If dversion < sdverison Then
+                                    Dim altversion As Integer = reader2.ReadToEnd
+                                    If altversion < serverversion Then
                                         CheckedListBox1.Items.Add(line)
                                         Dim idx As Integer = CheckedListBox1.FindString(line)
                                         If idx = ListBox.NoMatches Then
                                         Else
                                             CheckedListBox1.SetItemChecked(idx, True)
-                                            changeloglesen(sign(1), sign(0)) 'Versions txt bestimmt es erst am ende und nicht nach jeder zeile
+                                            changeloglesen(Splitdata(1), Splitdata(0)) 'Versions txt bestimmt es erst am ende und nicht nach jeder zeile
                                         End If
 
                                         'Verfügbare updates schreiben und updates einlesen
@@ -135,7 +135,7 @@ Public Class start
 
                                         Try
                                             For i As Integer = 0 To 999999
-                                                If changelogread(i) Like "*" & sign(1) And changelogread(i) Like "*Komponente(" & sign(0) & ")*" Then
+                                                If changelogread(i) Like "*" & Splitdata(1) And changelogread(i) Like "*Komponente(" & Splitdata(0) & ")*" Then
                                                     versionzaehlung = i
                                                     Exit For
                                                 End If
@@ -182,7 +182,7 @@ Public Class start
                             CheckedListBox1.Items.Add(line)
                         End If
 
-                        sdverison = 0
+                        serverversion = 0
 
 
                         If CheckedListBox1.Items.Count = 1 Then
@@ -333,9 +333,9 @@ Public Class start
             End While
             download.GetAwaiter().GetResult() 'wirft den Fehler des Downloads
             My.Application.Log.WriteEntry("Download erffolgreich", TraceEventType.Information)
-        Catch wx As Exception
-            My.Application.Log.WriteEntry("Download fehlgeschlagen! " & wx.Message, TraceEventType.Critical)
-            Fehler("Fehler beim herunterladen", "Herunterladen " & komponentenname, wx.Message) 'Sub wird aufgerufen und das programm geschlossen
+        Catch ex As Exception
+            My.Application.Log.WriteEntry("Download fehlgeschlagen! " & ex.Message, TraceEventType.Critical)
+            Fehler("Fehler beim herunterladen", "Herunterladen " & komponentenname, ex.Message) 'Sub wird aufgerufen und das programm geschlossen
             My.Application.Log.DefaultFileLogWriter.Close()
             Exit Sub 'ohne Paket keine neue Version eintragen
         End Try
@@ -371,8 +371,8 @@ Public Class start
             If Not File.Exists(versionfile) Then
                 File.Delete(versionfile)
             End If
-            Using logWriter As IO.StreamWriter = File.CreateText(versionfile)
-                logWriter.WriteLine(infoversion)
+            Using versionWriter As IO.StreamWriter = File.CreateText(versionfile)
+                versionWriter.WriteLine(infoversion)
             End Using
             My.Application.Log.WriteEntry("Version setzen erffolgreich", TraceEventType.Information)
         Catch ex As Exception
@@ -383,9 +383,9 @@ Public Class start
 
     End Sub
 
-    Sub Fehler(MSG As String, Sektion As String, dateilmsg As String)
+    Sub Fehler(MSG As String, Sektion As String, detailmsg As String)
         If Invoke(Function() MsgBox("           Fehler beim Installieren eines Updates!               " & vbCrLf & vbCrLf & "    Beim Installieren eines Updates ist ein kritischer Fehler beim " & Sektion & " aufgetreten! " _
-                  & vbCrLf & "Durch diesen Fehler kann das Updaten nicht richtig fertigestellt werden! " & vbCrLf & vbCrLf & "Fehler Nachricht: " & MSG & vbCrLf & "Exakter Fehler: " & dateilmsg _
+                  & vbCrLf & "Durch diesen Fehler kann das Updaten nicht richtig fertigestellt werden! " & vbCrLf & vbCrLf & "Fehler Nachricht: " & MSG & vbCrLf & "Exakter Fehler: " & detailmsg _
                   & vbCrLf & "Aufgetreten in: " & Sektion & vbCrLf & " Willst du das Update abbrechen?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Fehler beim Updaten")) = vbYes Then
             Invoke(Sub() Application.Exit())
         Else
@@ -468,15 +468,15 @@ Public Class start
 
             For Each dateiname As String In aryFi
 
-                Dim versionsnummer As String
+                Dim zeitstempel As String
 
                 Try
-                    versionsnummer = Now.ToString("yyyy-MM-dd-HH-mm-ss-fff")
+                    zeitstempel = Now.ToString("yyyy-MM-dd-HH-mm-ss-fff")
                     If Not System.IO.Directory.Exists("C:/Server_Manager/Update_Programm/Banner/Temp") Then
                         MkDir("C:/Server_Manager/Update_Programm/Banner/Temp")
                     End If
-                    My.Computer.FileSystem.CopyFile(dateiname, "C:/Server_Manager/Update_Programm/Banner/Temp/" & versionsnummer)
-                    PictureBox2.Image = Image.FromFile("C:/Server_Manager/Update_Programm/Banner/Temp/" & versionsnummer)
+                    My.Computer.FileSystem.CopyFile(dateiname, "C:/Server_Manager/Update_Programm/Banner/Temp/" & zeitstempel)
+                    PictureBox2.Image = Image.FromFile("C:/Server_Manager/Update_Programm/Banner/Temp/" & zeitstempel)
                     PictureBox2.Refresh()
                 Catch ex As Exception
                 End Try
@@ -491,9 +491,9 @@ Public Class start
 
 
             Dim aryFi2 As String() = IO.Directory.GetFiles("C:/Server_Manager/Update_Programm/Banner/Temp")
-            For Each zudelsch As String In aryFi2
+            For Each zuloeschen As String In aryFi2
                 Try
-                    System.IO.File.Delete(zudelsch)
+                    System.IO.File.Delete(zuloeschen)
                 Catch ex As Exception
 
                 End Try
@@ -507,9 +507,9 @@ Public Class start
     'bilder laden für banner widerholen
     Async Sub bannerladen()
         Try
-            Dim dlada As String = My.Settings.UpdateServer & "Banner.zip"
-            Dim dlzl As String = "C:/Server_Manager/Update_Programm/Banner.zip"
-            Backgroundwc.DownloadFile(New Uri(dlada), dlzl)
+            Dim downloadlink As String = My.Settings.UpdateServer & "Banner.zip"
+            Dim downloadziel As String = "C:/Server_Manager/Update_Programm/Banner.zip"
+            Backgroundwc.DownloadFile(New Uri(downloadlink), downloadziel)
             While Backgroundwc.IsBusy = True
             End While
 
