@@ -188,7 +188,7 @@ Public Class start
                         If CheckedListBox1.Items.Count = 1 Then
                             version.Text = "auf " & CheckedListBox1.Items(0).ToString
                         Else
-                            version.Text = CStr(CheckedListBox1.CheckedItems.Count) & " Komponenten Updates"
+                            version.Text = CheckedListBox1.CheckedItems.Count & " Komponenten Updates"
                         End If
                     Loop
 
@@ -316,7 +316,7 @@ Public Class start
         'Logger starten
         My.Application.Log.DefaultFileLogWriter.Location = Logging.LogFileLocation.Custom 'relativer Name unter dem Arbeitsverzeichnis
         My.Application.Log.DefaultFileLogWriter.CustomLocation = CurDir()
-        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format & ""
+        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         My.Application.Log.WriteEntry("Komponente zu Installieren: " & komponentenname & "      Version " & infoversion, TraceEventType.Information)
         My.Application.Log.WriteEntry("Webclient anfrage an: " & downloadlink, TraceEventType.Information)
@@ -397,7 +397,7 @@ Public Class start
             If e.TotalBytesToTransfer > 0 Then
                 Invoke(Sub()
                            Me.FlatProgressBar1.Value = CInt((e.BytesTransferred * 100) \ e.TotalBytesToTransfer)
-                           fortschritt.Text = CInt((e.BytesTransferred * 100) \ e.TotalBytesToTransfer) & "%"
+                           fortschritt.Text = (e.BytesTransferred * 100) \ e.TotalBytesToTransfer & "%"
                        End Sub)
 
 
@@ -450,7 +450,7 @@ Public Class start
         Try 'sender = Webklient name e = Antwort ist ja oder nich im besten Fall steht sie
             'e kann ausverlesen werden dazu wird einfach mit (e.) aufgerufen worden
             Invoke(Sub()
-                       fortschritt.Text = CStr(e.ProgressPercentage) & "%" 'Anzuzeiegen ist oben in progress bar die nummer statt a +b usw.
+                       fortschritt.Text = e.ProgressPercentage & "%" 'Anzuzeiegen ist oben in progress bar die nummer statt a +b usw.
                        FlatProgressBar1.Value = e.ProgressPercentage
                        FlatProgressBar1.Refresh()
                    End Sub)
@@ -537,9 +537,9 @@ Public Class start
         CheckForIllegalCrossThreadCalls = False
         My.Application.Log.DefaultFileLogWriter.Location = Logging.LogFileLocation.Custom 'relativer Name unter dem Arbeitsverzeichnis
         My.Application.Log.DefaultFileLogWriter.CustomLocation = CurDir()
-        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format & ""
+        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/Updates/Update-Log-" & My.Settings.Format
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
-        My.Application.Log.WriteEntry("Update Log Server_Manager   Datum:" & Date.Today & "     Genau:  " & My.Settings.Format & "", TraceEventType.Information)
+        My.Application.Log.WriteEntry("Update Log Server_Manager   Datum:" & Date.Today & "     Genau:  " & My.Settings.Format, TraceEventType.Information)
         My.Application.Log.WriteEntry("Komponenten zu Installieren: " & CheckedListBox1.CheckedItems.Count.ToString, TraceEventType.Information)
         My.Application.Log.WriteEntry("---------------------------------------------------------", TraceEventType.Information)
         Updatesanzeige.Text = "0 von " & CheckedListBox1.CheckedItems.Count.ToString
@@ -552,7 +552,7 @@ Public Class start
             Await Task.Run(Sub() Installieren(CheckedListBox1.Items(Item).ToString))
 
             counter = counter + 1
-            Updatesanzeige.Text = CStr(counter) & " von " & CheckedListBox1.CheckedItems.Count.ToString
+            Updatesanzeige.Text = counter & " von " & CheckedListBox1.CheckedItems.Count.ToString
         Next
         My.Application.Log.WriteEntry("Installieren abgeschlossen", TraceEventType.Information)
         fortschritt.Text = "---"
