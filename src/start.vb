@@ -90,12 +90,6 @@ Public Class start
                 'Versionen einlesen
                 Dim Versionenlesen() = File.ReadAllLines("C:/Server_Manager/Versionen/AppVersion")
                 Dim AppVersion As Integer = Versionenlesen(0) 'AppVersion einlesen
-                Dim versionstr As String = CStr(AppVersion)
-
-                Dim FindInDatei As Boolean = False 'Such boolen auf false für die suche
-
-
-                Dim lineCount As Integer = 0  'Startzahl Linicount um auf den Punkt mit der Version zu kommen
 
                 Dim versiondateilink As String = My.Settings.UpdateServer & "Server_Manager/Komponenten.txt"
                 Dim Versionsdateiziel As String = "C:/Server_Manager/Versionen/Vs.sm_man"
@@ -181,8 +175,6 @@ Public Class start
                         Else
                             CheckedListBox1.Items.Add(line)
                         End If
-
-                        serverversion = 0
 
 
                         If CheckedListBox1.Items.Count = 1 Then
@@ -460,7 +452,6 @@ Public Class start
 
     'Ganze Banner ersetzen auf tempordnern anzeigen
     Async Sub bannerakt()
-        Dim anzahll As Integer = 0
         Do
             'Ladet alle banner bilder aus dem ordner im Temp ordner
             Dim aryFi As String() = IO.Directory.GetFiles("C:/Server_Manager/Update_Programm/Banner")
@@ -481,11 +472,6 @@ Public Class start
                 Catch ex As Exception
                 End Try
                 Await Task.Delay(5000)
-
-                anzahll = anzahll + 1
-                If anzahll = 1000 Then
-                    anzahll = 0
-                End If
 
             Next
 
@@ -555,7 +541,6 @@ Public Class start
             Updatesanzeige.Text = counter & " von " & CheckedListBox1.CheckedItems.Count.ToString
         Next
         My.Application.Log.WriteEntry("Installieren abgeschlossen", TraceEventType.Information)
-        fortschritt.Text = "---"
         fortschritt.Text = "---"
         Status.Text = "Update Beendet"
         MsgBox("Updates wurden Installiert!", MsgBoxStyle.Information, "Installiert")
